@@ -1,0 +1,40 @@
+Imports RenleTro.Logger
+Imports System.Xml.Serialization
+Module GlobalsFunctions
+    Private Const currentFile As String = "GlobalsFunctions"
+
+    Private IsAutomated As Boolean = False
+    Private Verbose As Boolean = False
+    Private Mock As Boolean = False
+    Public DebugMode As Boolean = False
+
+    Public GalaxyTrackDataSet As New dsGalaxyTrack
+
+
+    ''' <summary>
+    ''' Arguments map by position to IsAutomated, Verbose and Mock.
+    ''' </summary>
+    Public Sub SetCommandLine(b As Boolean, c As Boolean, e As Boolean)
+
+        IsAutomated = b
+        Verbose = c
+        Mock = e
+
+    End Sub
+    
+    Public Sub StartLogging()
+        Try
+            ' Clearing first keeps repeated calls from attaching a second file logger.
+            AppLogger.Clear()
+            ' Verbose logs from Trace up; otherwise only errors.
+            If App.Configuration.VerboseLoggingEnabled = True Then
+                AppLogger.Add(New FileLogger(LogLevel.Trace))
+            Else
+                AppLogger.Add(New FileLogger(LogLevel.Error))
+            End If
+        Catch ex As Exception
+            AppLogger.LogMsg(LogLevel.Error, "StartLogging {0}: {1}", "{0}", ex.Message & " " & ex.ToString)
+        End Try
+    End Sub
+
+End Module
