@@ -88,6 +88,23 @@ Public Class CoreClientControl
 
 #End Region 'Events
 
+	Public Sub New(
+	ByVal EndPointName As String,
+	ByVal SerialNumber As String)
+		m_EndPointName = EndPointName
+		m_SerialKey = EncodeSerialNumber(SerialNumber)
+		m_InstanceContext = New InstanceContext(New CoreCallbackHandler)
+		m_ReconnectEvent = New System.Threading.ManualResetEvent(False)
+		m_WakeEvent = New System.Threading.ManualResetEvent(False)
+		m_StatusChangedEvent = New System.Threading.ManualResetEvent(False)
+		m_ObservationQueue = New Utility.BlockingQueue(Of Observation)(1000)
+		m_PalletQueue = New Utility.BlockingQueue(Of Pallet_Bundles)(1000)
+		m_Store = New TagObservationStore
+		m_StationStatus = New StationStatus
+		m_AuthResponse = New CoreAuthResponse(ErrorCode.NoResponse, Nothing)
+		m_Client = New CoreClient(m_InstanceContext, m_EndPointName)
+	End Sub
+
 	''' <summary>
 	''' Base64 of the UTF-8 bytes, e.g. "AB" -&gt; 65,66 -&gt; "QUI=". If the first conversion
 	''' fails, the result stays Nothing.
@@ -1161,7 +1178,7 @@ Public Class CoreClientControl
 					If Not m_PalletQueue.IsEmpty Then
 						' While offline, at most one item from each queue moves into the local
 						' store per pass. It waits there until the connection returns.
-						m_Store.RecordPallet(m_PalletQueue.Dequeue)
+						m_Store.AddPallet_Bundles(m_PalletQueue.Dequeue)
 					End If
 
 					If (m_ObservationQueue.IsEmpty = False) Then
@@ -1229,7 +1246,7 @@ Public Class CoreClientControl
 							Dim Obj As Observation = Nothing
 
 							Dim r As CoreResponse = Nothing
-							If m_Store.TryGetObservation(id, Obj) Then
+							If m_Store.GetNextInObs(id, Obj) Then
 								SendObservation(Obj, r)
 								'send to core server!
 								If (r IsNot Nothing AndAlso Not r.IsError) Then

@@ -17,5 +17,6 @@ Public Enum ErrorCode As Integer
 	ServerFault = 11
 	NoResponse = 12
 	BaseNotAuthorized = 13
+	UnableToParseCoreMessage = 14
 	Unknown = 255
 End Enum

@@ -57,6 +57,13 @@ Partial Public Class Observation
     Public Sub New(Timestamp As Date, EPCData As EPCEncoding, Antenna As Integer, ObsType As ObservationType)
         Me.New(Timestamp, EPCData, Nothing, Antenna, ObsType)
     End Sub
+    Public Sub New(Timestamp As Date, EPCData As EPCEncoding, StnName As String, Antenna As Integer, ObsType As ObservationType)
+        ObservationTime = Timestamp
+        TagId = EPCData
+        StationName = StnName
+        Me.Antenna = Antenna
+        Me.ObsType = ObsType
+    End Sub
 
 #End Region
 

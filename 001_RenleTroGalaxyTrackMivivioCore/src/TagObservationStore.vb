@@ -86,6 +86,23 @@ Friend Class TagObservationStore
     Private fadd_obs_count As Integer
     Private fwat_obs_count As Integer
 
+    Shared Sub New()
+        Main_SchemaList = New SortedList(Of String, String) From {
+            {"BundleLog", CREATE_BUNDLE_TABLE}, {"PalletLog", CREATE_PALLET_TABLE}, {"TagObservationLog", CREATE_OBSERVATION_TABLE}}
+    End Sub
+
+    ''' <summary>
+    ''' The database and its version marker live in the common application data folder.
+    ''' </summary>
+    Public Sub New()
+        fDBManager = New DBManager()
+        fDataStorePath = Path.Combine(CoreClientControl.GetCommonAppDataPath(), DB_NAME)
+        fDataStoreConnString = "Data Source=" & fDataStorePath
+        fSettingsPath = Path.Combine(CoreClientControl.GetCommonAppDataPath(), DB_VERSION_KEY & ".txt")
+        FlagForSignalAddedData = New ManualResetEvent(False)
+        FlagForSignalPassedData = New ManualResetEvent(False)
+    End Sub
+
     ''' <summary>
     ''' Returns the cached count, not a query. It is re-read from the database only on open and
     ''' after a failed insert or delete.
@@ -537,7 +554,7 @@ Friend Class TagObservationStore
                 cn.Close()
                 TryCreateDatabase = True
             Catch ex As Exception
-                Logger.AppLogger.LogMsg(LogLevel.ERR, "", {ex})
+                Logger.AppLogger.LogMsg(LogLevel.ERR, "Error creating database {0}", {ex})
                 Return False
             End Try
 
@@ -719,7 +736,7 @@ Friend Class TagObservationStore
 
         REM Get Count of elements in Bundle Store
         Public Function GetBundleCount() As Integer
-            GetBundleCount = Me.ExecuteSingleIntegerQuery("")
+            GetBundleCount = Me.ExecuteSingleIntegerQuery("SELECT COUNT(*) from BundleLog")
         End Function
 
         REM Commit a row to the BundleLog table
@@ -834,7 +851,7 @@ Friend Class TagObservationStore
             Try
 
                 Dim BundleReader As SqlServerCe.SqlCeDataReader = _
-                    Me.ExecuteQuery("")
+                    Me.ExecuteQuery("SELECT TOP (1) RecordId,PalletId,Timestamp,Type,Status,TagEPC,TagTID,PalletEPC,Portal FROM BundleLog ORDER BY RecordId ASC")
 
                 If BundleReader IsNot Nothing Then
                     Try
@@ -896,15 +913,15 @@ Friend Class TagObservationStore
 
             Try
 
-                Dim sql As String = String.Format("", PalletEPC)
+                Dim sql As String = "DELETE FROM BundleLog WHERE PalletEPC=@p0"
 
-                If Me.ExecuteNonQuery(sql) >= 0 Then
+                If Me.ExecuteNonQuery(sql, PalletEPC) >= 0 Then
                     result = True
                 End If
                 DeleteTagRecords = result
 
             Catch ex As Exception
-                Logger.AppLogger.LogMsg(LogLevel.ERR, "", {ex})
+                Logger.AppLogger.LogMsg(LogLevel.ERR, "Error deleting bundles of pallet {0}", {ex})
                 Return False
             End Try
 
@@ -1037,9 +1054,9 @@ Friend Class TagObservationStore
             Try
 
                 Dim BundlesExist As String = _
-                    String.Format("", AsValueString(epc, 60, False))
+                    "SELECT COUNT(TagEPC) from BundleLog WHERE TagEPC = @p0"
 
-                If Me.ExecuteCountQuery(BundlesExist) = 0 Then
+                If Me.ExecuteCountQuery(BundlesExist, epc) = 0 Then
                     Return False
                 End If
 
@@ -1063,7 +1080,7 @@ Friend Class TagObservationStore
                 DeletePalletRecords = (Me.ExecuteNonQuery(sql) >= 0)
 
             Catch ex As Exception
-                Logger.AppLogger.LogMsg(LogLevel.ERR, "", {ex})
+                Logger.AppLogger.LogMsg(LogLevel.ERR, "Error deleting pallet {0}", {ex})
                 Return False
             End Try
 
