@@ -10,6 +10,21 @@ Module GlobalsFunctions
 
     Public GalaxyTrackDataSet As New dsGalaxyTrack
 
+    ' Display and value columns of tblPlants, tblLines and tblProductFamily; tblProducts' SKU and GTIN.
+    Public Const colPlantName As String = "TableDescription"
+    Public Const colPlantValue As String = "TableEntry"
+    Public ReadOnly colProductSKU As String = GalaxyTrackDataSet.tblProducts.SKUColumn.ColumnName
+    Public ReadOnly colProductGTIN As String = GalaxyTrackDataSet.tblProducts.GTINColumn.ColumnName
+
+    Public ReadOnly Property IsInDemo As Boolean
+        Get
+            Return Mock
+        End Get
+    End Property
+
+    Public Function IsInDesignMode() As Boolean
+        Return System.ComponentModel.LicenseManager.UsageMode = System.ComponentModel.LicenseUsageMode.Designtime
+    End Function
 
     ''' <summary>
     ''' Arguments map by position to IsAutomated, Verbose and Mock.

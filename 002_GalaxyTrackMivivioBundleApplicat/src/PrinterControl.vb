@@ -50,6 +50,7 @@ Public Class PrinterControl
 #Region " Constants "
 
 	Private Const DEFAULT_PRINTER_BAUD_RATE As Integer = 9600
+	Public Const ULAppAck As String = "ULAppAck"
 
 	Private Const CONNECTION_TIMEOUT As Integer = 250000
 	Private Const CONNECTION_CHECK_INTERVAL As Integer = 60000
@@ -104,6 +105,13 @@ Public Class PrinterControl
 	Protected mEventQueue As BlockingQueue(Of CtrlEvent)
 
 	Private mStatusText As String
+
+	Public Sub New(cfg As ZebraConfig)
+		mConfig = cfg
+		If cfg.IsSerial Then SetCommPort(cfg.IPAddress) Else mIPAddress = cfg.IPAddress
+		mEventQueue = New BlockingQueue(Of CtrlEvent)(50)
+		mLock = New Object
+	End Sub
 
 #End Region
 
@@ -402,7 +410,6 @@ Public Class PrinterControl
 	''' 5 s, so a shutdown request can wait up to that long before it is seen.
 	''' </summary>
 	Private Sub PrinterConnect()
-		If Not GlobalsFunctions.IsInDemo Then
 
 			' Set the system to be unavailable
 			SetState(CtrlState.Initializing)
@@ -450,7 +457,6 @@ Public Class PrinterControl
 
 			End If
 
-		End If
 	End Sub
 
 	Private Function PrinterConnectIPAddress(IPAddress As String) As Boolean

@@ -1344,11 +1344,11 @@ Public Class clsSystemManager
                         ' counts as data available. Only an error response or a failed call marks
                         ' the load incomplete.
                         If Not respX.TableMasterList Is Nothing AndAlso respX.TableMasterList.Count > 0 Then
-                            If DmU52XXV00.tblPlants IsNot Nothing Then DmU52XXV00.tblPlants.Clear()
+                            If GalaxyTrackDataSet.tblPlants IsNot Nothing Then GalaxyTrackDataSet.tblPlants.Clear()
 
                             For Each itm As TableMaster In respX.TableMasterList
                                 Dim drTM As dsGalaxyTrack.tblPlantsRow
-                                drTM = DmU52XXV00.tblPlants.NewtblPlantsRow
+                                drTM = GalaxyTrackDataSet.tblPlants.NewtblPlantsRow
 
                                 ' Only entries of this table are stored, and an entry whose
                                 ' TableEntry is the table name itself is skipped. CInt throws on a
@@ -1365,12 +1365,12 @@ Public Class clsSystemManager
                                     End With
 
                                     drTM.EndEdit()
-                                    DmU52XXV00.tblPlants.AddtblPlantsRow(drTM)
+                                    GalaxyTrackDataSet.tblPlants.AddtblPlantsRow(drTM)
                                 End If
                             Next
 
                             ' AcceptChanges marks the rebuilt rows as unchanged.
-                            DmU52XXV00.tblPlants.AcceptChanges()
+                            GalaxyTrackDataSet.tblPlants.AcceptChanges()
 
                         End If
                     Else
@@ -1388,11 +1388,11 @@ Public Class clsSystemManager
                     If Not respX.IsError Then
 
                         If Not respX.TableMasterList Is Nothing AndAlso respX.TableMasterList.Count > 0 Then
-                            If DmU52XXV00.tblLines IsNot Nothing Then DmU52XXV00.tblLines.Clear()
+                            If GalaxyTrackDataSet.tblLines IsNot Nothing Then GalaxyTrackDataSet.tblLines.Clear()
 
                             For Each itm As TableMaster In respX.TableMasterList
                                 Dim drTM As dsGalaxyTrack.tblLinesRow
-                                drTM = DmU52XXV00.tblLines.NewtblLinesRow
+                                drTM = GalaxyTrackDataSet.tblLines.NewtblLinesRow
 
                                 If itm.TableName = "tblLines" And itm.TableEntry <> "tblLines" Then
 
@@ -1406,11 +1406,11 @@ Public Class clsSystemManager
                                     End With
 
                                     drTM.EndEdit()
-                                    DmU52XXV00.tblLines.AddtblLinesRow(drTM)
+                                    GalaxyTrackDataSet.tblLines.AddtblLinesRow(drTM)
                                 End If
                             Next
 
-                            DmU52XXV00.tblLines.AcceptChanges()
+                            GalaxyTrackDataSet.tblLines.AcceptChanges()
 
                         End If
                     Else
@@ -1426,11 +1426,11 @@ Public Class clsSystemManager
                     If Not respX.IsError Then
 
                         If Not respX.TableMasterList Is Nothing AndAlso respX.TableMasterList.Count > 0 Then
-                            If DmU52XXV00.tblProductFamily IsNot Nothing Then DmU52XXV00.tblProductFamily.Clear()
+                            If GalaxyTrackDataSet.tblProductFamily IsNot Nothing Then GalaxyTrackDataSet.tblProductFamily.Clear()
 
                             For Each itm As TableMaster In respX.TableMasterList
                                 Dim drTM As dsGalaxyTrack.tblProductFamilyRow
-                                drTM = DmU52XXV00.tblProductFamily.NewtblProductFamilyRow
+                                drTM = GalaxyTrackDataSet.tblProductFamily.NewtblProductFamilyRow
 
                                 If itm.TableName = "tblProductFamily" And itm.TableEntry <> "tblProductFamily" Then
 
@@ -1444,11 +1444,11 @@ Public Class clsSystemManager
                                     End With
 
                                     drTM.EndEdit()
-                                    DmU52XXV00.tblProductFamily.AddtblProductFamilyRow(drTM)
+                                    GalaxyTrackDataSet.tblProductFamily.AddtblProductFamilyRow(drTM)
                                 End If
                             Next
 
-                            DmU52XXV00.tblProductFamily.AcceptChanges()
+                            GalaxyTrackDataSet.tblProductFamily.AcceptChanges()
 
                         End If
                     Else
@@ -1469,11 +1469,11 @@ Public Class clsSystemManager
                         ' negative or non-numeric prefix or GTIN, which ends the load in the Catch
                         ' below.
                         If Not respP.ProductList Is Nothing AndAlso respP.ProductList.Count > 0 Then
-                            If DmU52XXV00.tblProducts IsNot Nothing Then DmU52XXV00.tblProducts.Clear()
+                            If GalaxyTrackDataSet.tblProducts IsNot Nothing Then GalaxyTrackDataSet.tblProducts.Clear()
 
                             For Each itm As Product In respP.ProductList
                                 Dim drProp As dsGalaxyTrack.tblProductsRow
-                                drProp = DmU52XXV00.tblProducts.NewtblProductsRow
+                                drProp = GalaxyTrackDataSet.tblProducts.NewtblProductsRow
 
                                 With itm
                                     drProp.RecordId = .RecordId
@@ -1528,10 +1528,10 @@ Public Class clsSystemManager
                                 End With
 
                                 drProp.EndEdit()
-                                DmU52XXV00.tblProducts.AddtblProductsRow(drProp)
+                                GalaxyTrackDataSet.tblProducts.AddtblProductsRow(drProp)
                             Next
 
-                            DmU52XXV00.tblProducts.AcceptChanges()
+                            GalaxyTrackDataSet.tblProducts.AcceptChanges()
 
                         End If
                     Else
@@ -2331,7 +2331,7 @@ Public Class clsSystemManager
                             mApplicatorStatus = mInput0_Applicator
                             UpdateApplicatorStatus(0, bitState)
                         Case 1
-                            UpdatePrinterWarningStatus(2, bitState)
+                            UpdatePrinterWarningStatus(1, bitState)
                         Case 2
                         Case 3
                             ' During a refresh the tamp and label flags are set directly, without

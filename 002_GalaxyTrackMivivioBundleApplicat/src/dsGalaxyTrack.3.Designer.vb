@@ -12,13 +12,13 @@ Partial Public Class dsGalaxyTrack
         Private Sub InitClass()
             Me.columnRecordId = New Global.System.Data.DataColumn(StringTable.Decode(17648), GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnRecordId)
-            Me.columnCompanyPrefix = New Global.System.Data.DataColumn(StringTable.Decode(17668), GetType(Long), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnCompanyPrefix = New Global.System.Data.DataColumn(StringTable.Decode(17668), GetType(ULong), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCompanyPrefix)
-            Me.columnGTIN = New Global.System.Data.DataColumn(StringTable.Decode(15168), GetType(Long), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnGTIN = New Global.System.Data.DataColumn(StringTable.Decode(15168), GetType(ULong), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnGTIN)
-            Me.columnGTIN12 = New Global.System.Data.DataColumn(StringTable.Decode(17698), GetType(Long), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnGTIN12 = New Global.System.Data.DataColumn(StringTable.Decode(17698), GetType(ULong), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnGTIN12)
-            Me.columnGTIN13 = New Global.System.Data.DataColumn(StringTable.Decode(17714), GetType(Long), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnGTIN13 = New Global.System.Data.DataColumn(StringTable.Decode(17714), GetType(ULong), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnGTIN13)
             Me.columnBrandName = New Global.System.Data.DataColumn(StringTable.Decode(17730), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnBrandName)
@@ -32,25 +32,25 @@ Partial Public Class dsGalaxyTrack
             MyBase.Columns.Add(Me.columnProductIndustry)
             Me.columnPackagingLevel = New Global.System.Data.DataColumn(StringTable.Decode(17848), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPackagingLevel)
-            Me.columnIsVariable = New Global.System.Data.DataColumn(StringTable.Decode(17880), GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnIsVariable = New Global.System.Data.DataColumn(StringTable.Decode(17880), GetType(Char), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnIsVariable)
-            Me.columnIsPurchasable = New Global.System.Data.DataColumn(StringTable.Decode(17904), GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnIsPurchasable = New Global.System.Data.DataColumn(StringTable.Decode(17904), GetType(Char), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnIsPurchasable)
             Me.columnStatusLabel = New Global.System.Data.DataColumn(StringTable.Decode(17934), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnStatusLabel)
             Me.columnDateAvailableforReuse = New Global.System.Data.DataColumn(StringTable.Decode(17960), GetType(Date), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnDateAvailableforReuse)
-            Me.columnHeight = New Global.System.Data.DataColumn(StringTable.Decode(18006), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnHeight = New Global.System.Data.DataColumn(StringTable.Decode(18006), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnHeight)
-            Me.columnWidth = New Global.System.Data.DataColumn(StringTable.Decode(18022), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnWidth = New Global.System.Data.DataColumn(StringTable.Decode(18022), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnWidth)
-            Me.columnDepth = New Global.System.Data.DataColumn(StringTable.Decode(18036), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnDepth = New Global.System.Data.DataColumn(StringTable.Decode(18036), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnDepth)
             Me.columnDimensionMeasure = New Global.System.Data.DataColumn(StringTable.Decode(18050), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnDimensionMeasure)
-            Me.columnGrossWeight = New Global.System.Data.DataColumn(StringTable.Decode(18086), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnGrossWeight = New Global.System.Data.DataColumn(StringTable.Decode(18086), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnGrossWeight)
-            Me.columnNetWeight = New Global.System.Data.DataColumn(StringTable.Decode(18112), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnNetWeight = New Global.System.Data.DataColumn(StringTable.Decode(18112), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNetWeight)
             Me.columnWeightMeasure = New Global.System.Data.DataColumn(StringTable.Decode(18134), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnWeightMeasure)
@@ -58,9 +58,9 @@ Partial Public Class dsGalaxyTrack
             MyBase.Columns.Add(Me.columnSKU)
             Me.columnComments = New Global.System.Data.DataColumn(StringTable.Decode(18164), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnComments)
-            Me.columnHasImage = New Global.System.Data.DataColumn(StringTable.Decode(18184), GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnHasImage = New Global.System.Data.DataColumn(StringTable.Decode(18184), GetType(Char), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnHasImage)
-            Me.columnCCPEnhanced = New Global.System.Data.DataColumn(StringTable.Decode(18204), GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnCCPEnhanced = New Global.System.Data.DataColumn(StringTable.Decode(18204), GetType(Char), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCCPEnhanced)
             Me.columnSubBrandName = New Global.System.Data.DataColumn(StringTable.Decode(18230), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSubBrandName)
@@ -68,15 +68,15 @@ Partial Public Class dsGalaxyTrack
             MyBase.Columns.Add(Me.columnProductDescriptionShort)
             Me.columnLabelDescription = New Global.System.Data.DataColumn(StringTable.Decode(18308), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnLabelDescription)
-            Me.columnNetContent1Count = New Global.System.Data.DataColumn(StringTable.Decode(18344), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnNetContent1Count = New Global.System.Data.DataColumn(StringTable.Decode(18344), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNetContent1Count)
             Me.columnNetContent1UnitOfMeasure = New Global.System.Data.DataColumn(StringTable.Decode(18380), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNetContent1UnitOfMeasure)
-            Me.columnNetContent2Count = New Global.System.Data.DataColumn(StringTable.Decode(18432), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnNetContent2Count = New Global.System.Data.DataColumn(StringTable.Decode(18432), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNetContent2Count)
             Me.columnNetContent2UnitOfMeassure = New Global.System.Data.DataColumn(StringTable.Decode(18468), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNetContent2UnitOfMeassure)
-            Me.columnNetContent3Count = New Global.System.Data.DataColumn(StringTable.Decode(18522), GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnNetContent3Count = New Global.System.Data.DataColumn(StringTable.Decode(18522), GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNetContent3Count)
             Me.columnNetContent3UnitOfMeasure = New Global.System.Data.DataColumn(StringTable.Decode(18558), GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNetContent3UnitOfMeasure)
@@ -259,6 +259,22 @@ Partial Public Class dsGalaxyTrack
             Me.BeginInit
             Me.InitClass
             Me.EndInit
+        End Sub
+        
+        Friend Sub New(ByVal table As Global.System.Data.DataTable)
+            MyBase.New
+            Me.TableName = table.TableName
+            If (table.CaseSensitive <> table.DataSet.CaseSensitive) Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If (table.Locale.ToString <> table.DataSet.Locale.ToString) Then
+                Me.Locale = table.Locale
+            End If
+            If (table.Namespace <> table.DataSet.Namespace) Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
         End Sub
         
         <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _

@@ -242,7 +242,7 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' This compares EncryptStringSHA256 of the typed password with the stored value. It returns
+    ''' This compares the HMAC of the typed password (as frmOptions stores it) with the stored value. It returns
     ''' False on a wrong password, a cancel, or any exception. Cancelled is set True only when the
     ''' dialog is not closed with OK and is never reset to False here.
     ''' </summary>
@@ -253,7 +253,7 @@ Public Class frmMain
 
             Using fep As New frmEnterPassword()
                 If fep.ShowDialog() = DialogResult.OK Then
-                    If Security.EncryptStringSHA256(fep.Password) = EncryptedValidPassword Then
+                    If RenleTro.Utility.Security.EncryptStringHMACSHA256AsBase64(fep.Password, "<HMAC-KEY-PLACEHOLDER>") = EncryptedValidPassword Then
                         Result = True
                     Else
                         MessageBox.Show("Incorrect password", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)

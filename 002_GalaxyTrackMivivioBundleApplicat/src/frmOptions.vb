@@ -45,7 +45,7 @@ Public Class frmOptions
         ' LoadControls clears it only at the end of its Try block.
         _frmGettingInitialized = True
 
-        lblVersion.Text = String.Format(lblVersion.Tag.ToString, My.Application.Info.Version.ToString)
+        lblVersion.Text = String.Format(lblVersion.Tag.ToString, My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build, My.Application.Info.Version.Revision)
 
         ' Only the tab pages are disabled; the menu, OK and Cancel stay usable.
         For Each ctl As Control In tbcPanels.TabPages
@@ -61,12 +61,12 @@ Public Class frmOptions
         SelectTab(btnGeneral)
 
         'Init plant
-        cboPlant.DataSource = GlobalsFunctions.DmU52XXV00.tblPlants
+        cboPlant.DataSource = GlobalsFunctions.GalaxyTrackDataSet.tblPlants
         cboPlant.DisplayMember = GlobalsFunctions.colPlantName
         cboPlant.ValueMember = GlobalsFunctions.colPlantValue
 
         'Init line
-        cboLine.DataSource = GlobalsFunctions.DmU52XXV00.tblLines
+        cboLine.DataSource = GlobalsFunctions.GalaxyTrackDataSet.tblLines
         ' tblLines is bound with the plant column names, so it must have columns with those names.
         ' The same holds for tblProductFamily.
         cboLine.DisplayMember = GlobalsFunctions.colPlantName
@@ -77,7 +77,7 @@ Public Class frmOptions
         ' Display and value members are set before the data source, so any SelectedIndexChanged
         ' raised by binding already gets the value column from SelectedValue.
         cboProductFamily.ValueMember = GlobalsFunctions.colPlantValue
-        cboProductFamily.DataSource = GlobalsFunctions.DmU52XXV00.tblProductFamily
+        cboProductFamily.DataSource = GlobalsFunctions.GalaxyTrackDataSet.tblProductFamily
 
         'Init Description
         lblSKUDescription.Text = App.Configuration.ProductDesc
@@ -167,9 +167,9 @@ Public Class frmOptions
             pos = 0
             For Each dr As Object In cboPlant.Items
                 ' Items are DataRowView objects, reached late bound. A match needs the stored code
-                ' to equal the Description column; with no match the binding's default selection
+                ' to equal the TableDescription column; with no match the binding's default selection
                 ' stays.
-                If dr.Row.Description = App.Configuration.PlantCode Then
+                If dr.Row.TableDescription = App.Configuration.PlantCode Then
                     cboPlant.SelectedIndex = pos
                     Exit For
                 End If
@@ -178,7 +178,7 @@ Public Class frmOptions
 
             pos = 0
             For Each dr As Object In cboLine.Items
-                If dr.Row.Description = App.Configuration.LineCode Then
+                If dr.Row.TableDescription = App.Configuration.LineCode Then
                     cboLine.SelectedIndex = pos
                     Exit For
                 End If
@@ -187,7 +187,7 @@ Public Class frmOptions
 
             pos = 0
             For Each dr As Object In cboProductFamily.Items
-                If dr.Row.Description = App.Configuration.ProductFamily Then
+                If dr.Row.TableDescription = App.Configuration.ProductFamily Then
                     cboProductFamily.SelectedIndex = pos
                     Exit For
                 End If
@@ -228,7 +228,7 @@ Public Class frmOptions
 
                 _Products.Clear()
 
-                For Each D As dsGalaxyTrack.tblProductsRow In GlobalsFunctions.DmU52XXV00.tblProducts.Rows
+                For Each D As dsGalaxyTrack.tblProductsRow In GlobalsFunctions.GalaxyTrackDataSet.tblProducts.Rows
                     If D.ProductFamily = App.Configuration.ProductFamilyValue Then
                         _Products.ImportRow(D)
                     End If
@@ -433,7 +433,7 @@ Public Class frmOptions
     End Function
 
     Private Sub txtCoreEndPointName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRFIDPower.GotFocus, txtCurrentPassword.GotFocus, txtNewPassword2.GotFocus, txtNewPassword1.GotFocus, txtSQLConnectionString.GotFocus, txtCoreEndPointName.GotFocus
-
+        oskbOptions.FocusControl = CType(sender, Control)
     End Sub
 
     Private Sub cbEnableverboseLogging_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbEnableVerboseLogging.CheckedChanged
@@ -458,7 +458,7 @@ Public Class frmOptions
         ' The lookup uses the full product table by SKU text, not the filtered copy.
         If cboSKU.SelectedIndex > -1 Then
 
-            dr = GlobalsFunctions.DmU52XXV00.tblProducts.FindBySKU(cboSKU.Text)
+            dr = GlobalsFunctions.GalaxyTrackDataSet.tblProducts.FindBySKU(cboSKU.Text)
 
             If Not dr Is Nothing Then
                 lblSKUDescription.Text = dr.ProductDescription
