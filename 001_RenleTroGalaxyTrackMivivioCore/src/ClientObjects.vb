@@ -53,6 +53,26 @@ Public Class CoreClient
     End Sub
 
     ''' <summary>
+    ''' Mono's ClientBase.Close ignores the binding's CloseTimeout and never completes the close of
+    ''' a duplex session, and its Abort can throw. These keep the .NET behaviour: a close bounded by
+    ''' the binding's CloseTimeout that aborts what is left, and an Abort that does not throw.
+    ''' </summary>
+    Public Shadows Sub Close()
+        Try
+            CType(Me, ICommunicationObject).Close(Endpoint.Binding.CloseTimeout)
+        Catch ex As TimeoutException
+            Abort()
+        End Try
+    End Sub
+
+    Public Shadows Sub Abort()
+        Try
+            MyBase.Abort()
+        Catch ex As Net.Sockets.SocketException
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Asks the service to send notifications to this client's callback instance. They arrive
     ''' through CoreCallbackHandler.RFIDTagRead.
     ''' </summary>

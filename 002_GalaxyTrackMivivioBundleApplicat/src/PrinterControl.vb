@@ -108,7 +108,7 @@ Public Class PrinterControl
 
 	Public Sub New(cfg As ZebraConfig)
 		mConfig = cfg
-		If cfg.IsSerial Then SetCommPort(cfg.IPAddress) Else mIPAddress = cfg.IPAddress
+		mIPAddress = cfg.IPAddress
 		mEventQueue = New BlockingQueue(Of CtrlEvent)(50)
 		mLock = New Object
 	End Sub

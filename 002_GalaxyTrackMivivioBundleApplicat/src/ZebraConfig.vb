@@ -4,14 +4,15 @@
 Public Class ZebraConfig
 
 	Public ReadOnly Property IPAddress As String
-	Public ReadOnly Property IsSerial As Boolean
 
 	' ^RS8: RFID setup for EPC Class 1 Gen 2 tags, as the label template uses.
 	Public ReadOnly Property ReaderSetupCommand As String = "^XA^RS8^XZ"
 
+	''' <summary>
+	''' The app always passes False; no caller reads the flag.
+	''' </summary>
 	Public Sub New(IPAddress As String, IsSerial As Boolean)
 		Me.IPAddress = IPAddress
-		Me.IsSerial = IsSerial
 	End Sub
 
 End Class

@@ -59,11 +59,12 @@ Namespace Global.RenleTro.Data
 		End Function
 
 		''' <summary>
-		''' The first column of the first row, or -1 when the query fails or gives no row.
+		''' The first column of the first row; -1 when it gives no row, 0 when the store can't be read
+		''' (it holds no rows then).
 		''' </summary>
 		Public Function ExecuteSingleIntegerQuery(ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
 			Dim rdr As SqlCeDataReader = ExecuteQuery(Sql, Values)
-			If rdr Is Nothing Then Return -1
+			If rdr Is Nothing Then Return 0
 			Try
 				Return If(rdr.Read(), GetIntegerValue(rdr(0), -1), -1)
 			Finally
