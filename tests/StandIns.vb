@@ -36,6 +36,8 @@ Public Module StandIns
 			Started(Name) = p
 			Output(Name) = log
 			AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() [Stop](Name)
+			' xunit runs the tests in an AppDomain of their own, where ProcessExit is not raised.
+			AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() [Stop](Name)
 			Return p
 		End SyncLock
 	End Function
