@@ -49,8 +49,8 @@ Public Class PrinterLabel
 
 	Public Shared Function BuildLabelFormat(pRFIDValue As String) As String
 		Try
-			' Strip out any preceder
-			Dim rfidValue = pRFIDValue.Replace("3F6", "")
+			' Strip out a leading preceder
+			Dim rfidValue = If(pRFIDValue.StartsWith("3F6"), pRFIDValue.Substring(3), pRFIDValue)
 
 			' ^ and ~ start ZPL commands, so they become '.', e.g. "3F6AB^1" gives "AB.1".
 			Return String.Format(TEMPLATE_Mivivio, rfidValue.Replace("^"c, "."c).Replace("~"c, "."c))
