@@ -78,10 +78,12 @@ Public Class AntennaMaster
 	End Function
 
 	Public Shared Operator =(am1 As AntennaMaster, am2 As AntennaMaster) As Boolean
+		If am1 Is Nothing OrElse am2 Is Nothing Then Return am1 Is am2
 		Return (am1.CompareTo(am2))
 	End Operator
 
 	Public Shared Operator <>(am1 As AntennaMaster, am2 As AntennaMaster) As Boolean
+		If am1 Is Nothing OrElse am2 Is Nothing Then Return am1 IsNot am2
 		Return (Not am1.CompareTo(am2))
 	End Operator
 

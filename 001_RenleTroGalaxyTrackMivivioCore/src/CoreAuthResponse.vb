@@ -57,7 +57,7 @@ Public Class CoreAuthResponse
 		Else
 			' The tag timing values are left out. For example, AuthToken "T1", 4 antennas,
 			' StationType "S" and TampDelay 250 give "T1|4|S|250".
-			Return String.Format("{0}|{1}|{2}|{3}", AuthToken, Antennas.ToString, StationType, TampDelay.ToString)
+			Return String.Format("{0}|{1}|{2}|{3}", AuthToken, Antennas, StationType, TampDelay.ToString)
 		End If
 	End Function
 

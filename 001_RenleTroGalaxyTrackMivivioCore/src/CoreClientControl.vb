@@ -39,13 +39,15 @@ Public Class CoreClientControl
 #Region " Class Memebers "
 
 	''' <summary>
-	''' Set to 1 at thread start and to 5000 after a lost connection.
+	''' Set to 1 at thread start, to 5000 after a lost connection and to the reply's retry interval
+	''' after a refused sign-in.
 	''' </summary>
 	Private m_RetryMsecs As Integer
 	Private m_EndPointName As String
 	Private m_Client As CoreClient
 	Private m_SerialKey As String
 	Private m_AuthResponse As CoreAuthResponse
+	Private ReadOnly m_AuthLock As New Object
 	''' <summary>
 	''' Sent with every service call; cleared by Disconnect.
 	''' </summary>
@@ -209,9 +211,9 @@ Public Class CoreClientControl
 #Region "SYNC FUNCTIONS"
 
 	''' <summary>
-	''' Each call builds its own proxy on the shared instance context. If the server reports
-	''' NotAuthorized, it signs in again once and retries once. Any exception aborts the proxy
-	''' and tears down the shared connection. A missing reply becomes ServerFault. Returns True
+	''' Each call builds its own proxy on the shared instance context and closes it after a
+	''' normal call. If the server reports NotAuthorized, it signs in again once and retries once.
+	''' Any exception aborts the proxy and tears down the shared connection. A missing reply becomes ServerFault. Returns True
 	''' only for a non-error reply.
 	''' </summary>
 	Public Function GetAntennaMaster(
@@ -231,6 +233,7 @@ Public Class CoreClientControl
 						Reply = svc.GetAntennaMaster(m_AuthToken, AntID)
 					End If
 				End If
+				svc.Close()
 			Else
 				' Not signed in: a NotAuthorized reply is built locally and the server is not
 				' contacted.
@@ -333,6 +336,7 @@ Public Class CoreClientControl
 						reply = svc.Bundles_UpdatePallets(m_AuthToken, PalletBundles)
 					End If
 				End If
+				svc.Close()
 			Else
 				reply = New CoreResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -364,6 +368,7 @@ Public Class CoreClientControl
 						reply = svc.Bundles_Delete(m_AuthToken, RecordId)
 					End If
 				End If
+				svc.Close()
 			Else
 				reply = New CoreResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -394,6 +399,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreBundleResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -424,6 +430,7 @@ Public Class CoreClientControl
 						reply = svc.Bundles_GetByCreation(m_AuthToken, StartDte, EndDte)
 					End If
 				End If
+				svc.Close()
 			Else
 				reply = New CoreBundleResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -454,6 +461,7 @@ Public Class CoreClientControl
 						reply = svc.Bundles_GetByByPalletEPC(m_AuthToken, PalletEPC)
 					End If
 				End If
+				svc.Close()
 			Else
 				reply = New CoreBundleResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -486,6 +494,7 @@ Public Class CoreClientControl
 						reply = svc.Pallet_Bundles_Update(m_AuthToken, PalletBundles)
 					End If
 				End If
+				svc.Close()
 			Else
 				reply = New CoreResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -517,6 +526,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CorePalletResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -548,6 +558,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CorePalletResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -579,6 +590,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -610,6 +622,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -641,6 +654,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreProductResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -672,6 +686,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreProductResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -703,6 +718,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreProductResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -734,6 +750,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -765,6 +782,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -796,6 +814,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreTableMasterResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -830,6 +849,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreTableMasterResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -861,6 +881,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreTableMasterResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -892,6 +913,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreObservationLogResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -923,6 +945,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreObservationLogResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -954,6 +977,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New CoreObservationLogResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -985,6 +1009,7 @@ Public Class CoreClientControl
 						Reply = svc.GetStationActivity(m_AuthToken, Station)
 					End If
 				End If
+				svc.Close()
 			Else
 				Reply = New RFIDTagReadInfoResponse(Core.ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -1016,6 +1041,7 @@ Public Class CoreClientControl
 					End If
 				End If
 
+				svc.Close()
 			Else
 				reply = New NextRefResponse(ErrorCode.NotAuthorized, Localization.Catalog.GetString(610))
 			End If
@@ -1129,10 +1155,6 @@ Public Class CoreClientControl
 							connectTmr = Stopwatch.StartNew
 							' Raised on failure too, carrying the failing response.
 							RaiseEvent AuthenticationChanged(Me, m_AuthResponse)
-						Else
-							AppLogger.LogMsg(LogLevel.DBG, Localization.Catalog.GetString(2134))
-							RaiseEvent AuthenticationChanged(Me, m_AuthResponse)
-
 							If (m_AuthResponse.IsError) Then
 								Select Case m_AuthResponse.ErrCode
 									Case Core.ErrorCode.NotAuthorized
@@ -1154,21 +1176,24 @@ Public Class CoreClientControl
 									Case Core.ErrorCode.InvalidStationNumber
 								End Select
 								connectTmr = Stopwatch.StartNew
-							Else
-								If Subscribe() Then
-									' Only a subscribed session counts as signed in. Setting
-									' the status event next makes the first connected pass
-									' push the current station status.
-									bAuthenticated = True
-									' Just logged on successfully
-									Me.m_StatusChangedEvent.Set()
-									RaiseEvent ConnectionStatusChanged(Me, True)
+							End If
+						Else
+							AppLogger.LogMsg(LogLevel.DBG, Localization.Catalog.GetString(2134))
+							RaiseEvent AuthenticationChanged(Me, m_AuthResponse)
 
-								Else
-									' Subscribe has already disconnected on failure, so the
-									' next pass rebuilds the client before retrying.
-									connectTmr = Stopwatch.StartNew
-								End If
+							If Subscribe() Then
+								' Only a subscribed session counts as signed in. Setting
+								' the status event next makes the first connected pass
+								' push the current station status.
+								bAuthenticated = True
+								' Just logged on successfully
+								Me.m_StatusChangedEvent.Set()
+								RaiseEvent ConnectionStatusChanged(Me, True)
+
+							Else
+								' Subscribe has already disconnected on failure, so the
+								' next pass rebuilds the client before retrying.
+								connectTmr = Stopwatch.StartNew
 							End If
 						End If
 					End If
@@ -1302,7 +1327,7 @@ Public Class CoreClientControl
 
 		Dim result As Boolean
 
-		SyncLock Me.m_AuthResponse
+		SyncLock Me.m_AuthLock
 			result = ((
 			Me.m_AuthResponse IsNot Nothing) AndAlso
 			(Not Me.m_AuthResponse.IsError))
@@ -1374,7 +1399,7 @@ Public Class CoreClientControl
 
 		Try
 			' this is the key to fix stations logon problem
-			SyncLock Me.m_AuthResponse
+			SyncLock Me.m_AuthLock
 				' m_SerialKey is the Base64 text built by EncodeSerialNumber.
 				Me.m_AuthResponse = Me.m_Client.AuthenticateStation(Me.m_SerialKey)
 				retVal = (Not Me.m_AuthResponse.IsError)

@@ -9,7 +9,7 @@ Imports System.Text.RegularExpressions
 
     ''' <summary>
     ''' Only the nine-argument constructor sets this. Instances from the five-argument or Gen2
-    ''' constructors leave it Nothing, so GetHexStringFull returns Nothing for them.
+    ''' constructors leave it Nothing.
     ''' </summary>
     Public SGTIN96Tag As SGTIN96
 
@@ -347,25 +347,21 @@ Imports System.Text.RegularExpressions
     Public ReadOnly Property GetTagUriString
         Get
             Dim TagstringSerialNbr As String = Plant.ToString + Line.ToString + Year.ToString.PadLeft(3, "0") + DOY.ToString.PadLeft(3, "0") + SerialNumber.ToString.PadLeft(5, "0")
-            ' Pads prefix to 9 and item reference to 4 digits, the partition 3 split. PadLeft
-            ' never shortens a longer value.
-            Dim ReturnString As Object = String.Format("{0}.{1}.{2}.{3}", FilterValue.ToString, CompanyPrefix.ToString.PadLeft(9, "0"), ItemReference.ToString.PadLeft(4, "0"), SerialNumber)
+            ' Pads prefix and item reference to the digit counts of the tag's partition.
+            Dim ReturnString As Object = String.Format("{0}.{1}.{2}.{3}", FilterValue.ToString, CompanyPrefix.ToString.PadLeft(CompanyPrefixLength, "0"), ItemReference.ToString.PadLeft(ItemReferenceLength, "0"), SerialNumber)
             Return ReturnString
         End Get
     End Property
 
     Public Overrides Function GetHexStringFull() As String
-        Dim TagHex As String = Nothing
-        If SGTIN96Tag Is Nothing Then
-        Else
-            TagHex = SGTIN96Tag.GetHexStringFull
-        End If
+        Dim TagHex As String = MyBase.GetHexStringFull
         Return TagHex
     End Function
 
     Protected Shared Sub ThrowUriInvalidEx(ByVal EncodingScheme As String, ByVal Uri As String)
         Dim ExceptionMsg As String = String.Format("Uri is an invalid ""{1}"" EPC Tag Encoding Uri ""{0}"".", Uri, EncodingScheme)
-        Dim UriInvalidEx As New ArgumentException(Uri, ExceptionMsg)
+        Dim UriInvalidEx As New ArgumentException(ExceptionMsg, Uri)
+        Throw UriInvalidEx
     End Sub
     ''' <summary>
     ''' Convert an EPC TagEncoding URI into an SGTIN96 EPC tag.

@@ -456,6 +456,7 @@ Friend Class TagObservationStore
                 While EachTableReader.Read
                     result.Add(GetStringValue(EachTableReader("TABLE_NAME"), "", True))
                 End While
+                EachTableReader.Close()
 
                 TryReadTableNames = True
             Catch ex As Exception
@@ -504,6 +505,7 @@ Friend Class TagObservationStore
                 lResultOfInit = Me.TryReadTableNames(EachTable)
 
                 If lResultOfInit Then
+                    result = True
                     ' List.Contains is a case-sensitive match, so keys must be spelled exactly as
                     ' INFORMATION_SCHEMA reports the table names.
                     For Each myKVP As KeyValuePair(Of String, String) In TagObservationStore.Main_SchemaList

@@ -63,7 +63,7 @@ Public Class TagSerial
             Return CType(MivivioSGTIN.GetBits(24, 16), UInt16)
         End Get
         Set(ByVal value As UInt16)
-            MivivioSGTIN.SetBits(24, 16, CType(value, Byte))
+            MivivioSGTIN.SetBits(24, 16, value)
         End Set
     End Property
 
@@ -95,7 +95,8 @@ Public Class TagSerial
             Return New DateTime(_Year + 2021, 1, 1).AddDays(_DOY - 1)
         End Get
         Set(value As DateTime)
-            value = RunDate
+            _Year = CUShort(value.Year - 2021)
+            _DOY = CUShort(value.DayOfYear)
         End Set
     End Property
 End Class

@@ -62,7 +62,13 @@ Public Class CoreClientControlTests
 		Assert.True(WaitFor(Function() BadAuth.Count > 0))
 		Assert.Equal(ErrorCode.InvalidActivationKey, BadAuth.First.ErrCode)
 		Assert.False(Bad.IsConnected)
+		' A refused key is not tried again at the worker's next pass (5 s on), only after its
+		' retry interval.
+		Thread.Sleep(6000)
+		Assert.Equal(1, BadAuth.Count)
 		Bad.Shutdown()
+		' A reply without antennas still formats.
+		Assert.Equal("|||0", New CoreAuthResponse().ToString)
 
 		' Shutdown logs off: the session's token is refused from then on.
 		Dim Pr As CoreProductResponse = Nothing
@@ -123,6 +129,8 @@ Public Class CoreClientControlTests
 		Assert.Equal(ErrorCode.NotFound, Pl.ErrCode)
 		Assert.False(Core.Product_Update(New Product With {.RecordId = -1}, R))
 		Assert.True(R.IsError)
+		' Each call closes its own channel; only the session's stays open.
+		Assert.InRange(Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties.GetActiveTcpConnections.Count(Function(c) c.RemoteEndPoint.Port = 8732 AndAlso c.State = Net.NetworkInformation.TcpState.Established), 1, 2)
 		Core.Shutdown()
 
 		' Not signed in: answered at once, without a server to reach.

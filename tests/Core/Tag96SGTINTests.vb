@@ -16,11 +16,25 @@ Public Class Tag96SGTINTests
 		Dim Tag = MakeTag()
 		Assert.Equal(Hex, Tag.GetHexString)
 		Assert.Equal(81708975314UL, Tag.SerialNumber)
+		' Partition 5: a 7-digit prefix and a 6-digit item reference.
+		Assert.Equal("3.0614141.812345.81708975314", Tag.GetTagUriString)
 	End Sub
 
 	<Fact>
 	Public Sub HexStringFullIsPCColonEPC()
 		Assert.Equal("3000:" & Hex, MakeTag.GetHexStringFull)
+		' From the five-argument constructor, and after a field changes.
+		Dim Tag As New Tag96SGTIN(3, 5, 614141, 812345, 81708975314UL)
+		Assert.Equal("3000:" & Hex, Tag.GetHexStringFull)
+		Tag.SerialNumber = 81708975315UL
+		Assert.Equal("3000:3074257BF7194E53063C04D3", Tag.GetHexStringFull)
+	End Sub
+
+	<Fact>
+	Public Sub TagSerialKeepsItsRunDate()
+		' Day 275, above a byte's range.
+		Dim Serial As New TagSerial With {._RunDate = New Date(2024, 10, 1)}
+		Assert.Equal(New Date(2024, 10, 1), Serial._RunDate)
 	End Sub
 
 	<Fact>
