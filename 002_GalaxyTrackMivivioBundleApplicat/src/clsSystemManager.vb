@@ -1807,9 +1807,11 @@ Public Class clsSystemManager
     Private Sub CheckForReadyState()
         Try
             ' Tag building needs all six values nonzero. CreateSGTIN96Value applies the same test
-            ' before it builds a tag.
+            ' before it builds a tag. A zero value requests Fault and ends the check, so no later
+            ' request replaces the Fault.
             If App.Configuration.PlantValue = 0 Or App.Configuration.LineValue = 0 Or App.Configuration.GTINFilter = 0 Or App.Configuration.GRINPartition = 0 Or App.Configuration.GTINCompanyPrefix = 0 Or App.Configuration.GTINValue = 0 Then
                 ChangeState(SysState.Fault)
+                Return
             End If
 
             If mIOCtrl Is Nothing OrElse mIOCtrl.IsConnected = False Then

@@ -24,14 +24,14 @@ Public Class AppStartTests
 	End Sub
 
 	<Fact>
-	Public Sub CoreSignsInAndLoadsTheTablesAnUnknownKeyStaysRed()
+	Public Sub CoreSignsInAndLoadsTheTablesAnUnknownKeyStaysRedAZeroPlantFaults()
 		Dim f As frmMain = Ready()
 		Assert.Equal(Green, Ball(f.picCoreStatus))
 		Dim ds = GlobalsFunctions.GalaxyTrackDataSet
 		Assert.Equal({3, 7, 2, 3}, {ds.tblPlants.Count, ds.tblLines.Count, ds.tblProductFamily.Count, ds.tblProducts.Count})
 		Assert.Contains(ds.tblProducts, Function(p) p.SKU = App.Configuration.SKUCode)
 
-		Dim Key As String = App.Configuration.InstalledResourceCode1, Answers As New List(Of Boolean)
+		Dim Key As String = App.Configuration.InstalledResourceCode1, Answers As New List(Of Boolean), Plant As Integer = App.Configuration.PlantValue
 		App.Configuration.InstalledResourceCode1 = "UNKNOWN-KEY"
 		Try
 			f = Open()
@@ -40,8 +40,17 @@ Public Class AppStartTests
 			Assert.DoesNotContain(True, Answers)
 			Assert.Equal(Red, Ball(f.picCoreStatus))
 			Assert.NotEqual("Idle", State())
+
+			' The right key and a plant of 0: Faulted, though every device is ready.
+			App.Configuration.InstalledResourceCode1 = Key
+			App.Configuration.PlantValue = 0
+			f = Open()
+			Assert.True(WaitFor(Function() Ball(f.picCoreStatus) = Green AndAlso Ball(f.picPrinterStatus) = Green, 60))
+			Threading.Thread.Sleep(2000)
+			Assert.Equal("Faulted", State())
 		Finally
 			App.Configuration.InstalledResourceCode1 = Key
+			App.Configuration.PlantValue = Plant
 			Close()
 		End Try
 	End Sub
