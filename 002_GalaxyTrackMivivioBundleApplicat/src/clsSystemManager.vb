@@ -1317,7 +1317,7 @@ Public Class clsSystemManager
         Try
             If m_mCoreIsAuthenticated Then
                 m_DataUpdated = RobConfigData()
-                mCoreAuthTimer.Enabled = False
+                mCoreAuthTimer.Enabled = Not m_DataUpdated
                 CheckCoreConfigData()
 
             End If

@@ -1,4 +1,5 @@
 Imports GalaxyTrack.Mivivio.BundleApplicator
+Imports RenleTro.GalaxyTrack.Mivivio.Core
 
 ''' <summary>
 ''' Issue 4: the main window, its Core, IO board and printer connections, Ready and Exit, through frmMain.
@@ -52,6 +53,27 @@ Public Class AppStartTests
 			App.Configuration.InstalledResourceCode1 = Key
 			App.Configuration.PlantValue = Plant
 			Close()
+		End Try
+	End Sub
+
+	<Fact>
+	Public Sub TablesThatFailToLoadAreLoadedAgainUntilTheyCome()
+		' The Core data without the plants: each load fails until a plant is added.
+		Dim Data As XElement = XElement.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "CoreServer", "CoreData.xml"))
+		Data.Elements("TableMaster").Where(Function(e) e.@TableName = "tblPlants").Remove()
+		Dim File As String = IO.Path.GetTempFileName()
+		Data.Save(File)
+		StandIns.Stop("CoreServer")
+		StandIns.Start("CoreServer", "8732 " & File)
+		Try
+			Open()
+			Assert.True(WaitFor(Function() Printed("CoreServer").Contains("tblPlants)"), 40))
+			Assert.True(Core().TableMaster_Insert(New TableMaster("tblPlants", "1", "PLANT1", "A"), Nothing))
+			Assert.True(WaitFor(Function() State() = "Idle", 30))
+		Finally
+			Close()
+			StandIns.Stop("CoreServer")
+			IO.File.Delete(File)
 		End Try
 	End Sub
 
