@@ -1076,7 +1076,7 @@ Public Class clsSystemManager
         Try
             ExitState()
             ' m_PrevState keeps the state being left. CheckForReadyState returns to it when the
-            ' system recovers in a state other than Startup, Failed, Fault or Idle.
+            ' system recovers, pause released, in a state other than Startup, Failed, Fault or Idle.
             m_PrevState = m_CurState
             m_CurState = NewState
             EnterState()
@@ -1874,9 +1874,12 @@ Public Class clsSystemManager
                     mLabelEject_AuthHold = 1
                     EjectLabel()
                 End If
-                ' Recovery from Startup, Failed, Fault or Idle goes to Idle. From any other state
-                ' it returns to the state held before the last applied change.
-                If m_CurState = SysState.Startup Or m_CurState = SysState.Failed Or m_CurState = SysState.Fault Or m_CurState = SysState.Idle Then
+                ' While pause is engaged the system stays in, or goes back to, Paused. Otherwise
+                ' recovery from Startup, Failed, Fault or Idle goes to Idle, and from any other
+                ' state it returns to the state held before the last applied change.
+                If mPauseIsEngaged Then
+                    ChangeState(SysState.Paused)
+                ElseIf m_CurState = SysState.Startup Or m_CurState = SysState.Failed Or m_CurState = SysState.Fault Or m_CurState = SysState.Idle Then
                     ChangeState(SysState.Idle)
                 Else
                     ChangeState(m_PrevState)

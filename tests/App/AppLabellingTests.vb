@@ -73,6 +73,11 @@ Public Class AppLabellingTests
 		Assert.Equal("Resume", Ui(Function() f.btnPause.Text))
 		Assert.True(WaitFor(Function() State() = "Paused" AndAlso Printed("G400Board", p).Contains("buzzer = On")))
 		Bundle()
+		' The board drops out and comes back: Faulted, then Paused while the pause holds.
+		StandIns.Stop("G400Board")
+		Assert.True(WaitFor(Function() State() = "Faulted"))
+		Board()
+		Assert.True(WaitFor(Function() Ball(f.picDigital_IOStatus) = Green AndAlso State() = "Paused"))
 		Ui(Sub() f.btnPause.PerformClick())
 		Assert.Equal("Pause", Ui(Function() f.btnPause.Text))
 		Assert.True(WaitFor(Function() State() = "Idle"))
