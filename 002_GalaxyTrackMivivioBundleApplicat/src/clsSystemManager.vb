@@ -815,8 +815,9 @@ Public Class clsSystemManager
                                     ApplyLabel()
 
                                 Case SysEventCode.PauseChanged
+                                    ' Already paused: m_PauseStatePrevState keeps the state held
+                                    ' before the pause.
                                     If mPauseIsEngaged = True Then
-                                        m_PauseStatePrevState = m_CurState
                                         ChangeState(SysState.Paused)
                                     Else
                                         ChangeState(m_PauseStatePrevState)

@@ -72,6 +72,7 @@ Public Class AppLabellingTests
 		Ui(Sub() f.btnPause.PerformClick())
 		Assert.Equal("Resume", Ui(Function() f.btnPause.Text))
 		Assert.True(WaitFor(Function() State() = "Paused" AndAlso Printed("G400Board", p).Contains("buzzer = On")))
+		Manager().PauseSystem = True	' paused a second time
 		Bundle()
 		' The board drops out and comes back: Faulted, then Paused while the pause holds.
 		StandIns.Stop("G400Board")
