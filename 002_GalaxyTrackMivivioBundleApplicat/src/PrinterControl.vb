@@ -419,9 +419,8 @@ Public Class PrinterControl
 			' Is this a demo
 			If (GlobalsFunctions.IsInDemo) Then
 
-				If Not (String.IsNullOrEmpty(mIPAddress)) Then
-					bOk = PrinterConnectIPAddress(mIPAddress)
-				End If
+				' A demo needs no printer address: the printer object alone counts as connected.
+				bOk = PrinterConnectIPAddress(mIPAddress)
 
 			Else
 

@@ -249,6 +249,7 @@ Public Class OptionsTests
 	<Fact>
 	Public Sub DemoSwitchCountsThePrinterConnectedWithNoPrinter()
 		StandIns.Stop("ZebraPrinter")
+		App.Configuration.PrinterIPAddress = ""	' and no printer address
 		WithMain(Sub(F) Assert.True(Pump(Function() Field(F, "m_PrinterConnected"), 15)), Mock:=True)
 	End Sub
 
