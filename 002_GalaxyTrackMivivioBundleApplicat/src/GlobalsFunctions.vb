@@ -48,7 +48,7 @@ Module GlobalsFunctions
                 AppLogger.Add(New FileLogger(LogLevel.Error))
             End If
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.Error, "StartLogging {0}: {1}", "{0}", ex.Message & " " & ex.ToString)
+            AppLogger.LogMsg(LogLevel.Error, "StartLogging {0}: {1}", currentFile, ex.Message & " " & ex.ToString)
         End Try
     End Sub
 
