@@ -300,6 +300,7 @@ Public Class frmMain
             AppLogger.LogMsg(LogLevel.Debug, "Recycling machine start up sequence.")
             ' init variables
             m_Resetting = True
+            m_DisplayMessageXTime = "Resetting"
             ' A zero index restarts the dot cycle in tmrResetting_Tick.
             m_ScrollIdx = 0
             Me.tmrResetting.Enabled = True
