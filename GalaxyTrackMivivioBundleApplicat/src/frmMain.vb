@@ -1,4 +1,3 @@
-Imports GalaxyTrack.Mivivio.Core
 Imports RenleTro.Logger
 Imports RenleTro.Windows.Forms
 

@@ -4,8 +4,6 @@ Option Strict Off
 Imports RenleTro
 Imports RenleTro.Logger
 Imports RenleTro.RFID.EPCglobal
-Imports GalaxyTrack.Mivivio.Core
-Imports GalaxyTrack.Mivivio.Core.GlobalsFunctions
 Imports RenleTro.Windows.Forms
 
 
