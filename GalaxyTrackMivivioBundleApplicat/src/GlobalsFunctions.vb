@@ -29,11 +29,11 @@ Module GlobalsFunctions
     ''' <summary>
     ''' Arguments map by position to IsAutomated, Verbose and Mock.
     ''' </summary>
-    Public Sub SetCommandLine(b As Boolean, c As Boolean, e As Boolean)
+    Public Sub SetCommandLine(automatedSwitch As Boolean, verboseSwitch As Boolean, mockSwitch As Boolean)
 
-        IsAutomated = b
-        Verbose = c
-        Mock = e
+        IsAutomated = automatedSwitch
+        Verbose = verboseSwitch
+        Mock = mockSwitch
 
     End Sub
     
