@@ -2182,7 +2182,6 @@ Public Class clsSystemManager
                 If mCurProdVal IsNot Nothing Then
                     If mCurProdVal.SGTIN96Tag IsNot Nothing Then
                         Dim coreResp As CoreResponse = Nothing
-                        Dim tagObservation As New Observation(Now, mCurProdVal.SGTIN96Tag, 1, Observation.ObservationType.Initialize)
                         Dim obs As New Observation(Now, mCurProdVal.SGTIN96Tag.GetHexString(), "", 1, Observation.ObservationType.Initialize, 0, "", "", "TagApplied", "Applied", "")
                         obs.StationName = App.Configuration.LineCode
                         obs.Type = "TagApplied"
