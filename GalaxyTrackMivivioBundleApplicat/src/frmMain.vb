@@ -419,7 +419,7 @@ Public Class frmMain
 
         If Me.InvokeRequired Then
             ' attempting to access object from another thread
-            Me.BeginInvoke(New clsSystemManager.CoreAuthenticationChangedDelegate(AddressOf m_SystemMgr_mIOConnectionStatusChanged), New Object() {sender, mIOConn})
+            Me.BeginInvoke(New clsSystemManager.mIOCtrlConnectionStatusChangedDelegate(AddressOf m_SystemMgr_mIOConnectionStatusChanged), New Object() {sender, mIOConn})
             Return
         End If
 
