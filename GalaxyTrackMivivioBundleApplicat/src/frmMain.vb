@@ -84,7 +84,7 @@ Public Class frmMain
     ''' Logging is set up first so later start-up failures are written to the file logger. Any
     ''' exception here is logged and the form still opens.
     ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' init logging
             AppLogger.LogMsgUncond(LogLevel.Debug, "Application Startup - Ver:  {0}", My.Application.Info.Version.ToString())
