@@ -430,7 +430,7 @@ Public Class frmOptions
         Return New TimeSpan(value.Hours, value.Minutes, 0)
     End Function
 
-    Private Sub txtCoreEndPointName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRFIDPower.GotFocus, txtCurrentPassword.GotFocus, txtNewPassword2.GotFocus, txtNewPassword1.GotFocus, txtSQLConnectionString.GotFocus, txtCoreEndPointName.GotFocus
+    Private Sub TextBox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRFIDPower.GotFocus, txtCurrentPassword.GotFocus, txtNewPassword2.GotFocus, txtNewPassword1.GotFocus, txtSQLConnectionString.GotFocus, txtCoreEndPointName.GotFocus
         oskbOptions.FocusControl = CType(sender, Control)
     End Sub
 
