@@ -18,7 +18,7 @@ Public Class clsSystemManager
     Private mSystemIsCompletelyPreped As Boolean
     Private mPauseIsEngaged As Boolean
     Private m_PauseStatePrevState As SysState
-    Private mPauseButtonHasBeenPressed As Boolean
+    Private mResetRequested As Boolean
     ''' <summary>
     ''' Label eject hold. 0 means none pending, 1 means the eject output is driven and waiting for
     ''' the tamp to move, and 2 means the eject stroke was seen. CheckForReadyState ejects at
@@ -250,10 +250,10 @@ Public Class clsSystemManager
 
     Public Property ResetSystem As Boolean
         Get
-            Return mPauseButtonHasBeenPressed
+            Return mResetRequested
         End Get
         Set(value As Boolean)
-            mPauseButtonHasBeenPressed = value
+            mResetRequested = value
         End Set
     End Property
 
