@@ -210,10 +210,10 @@ Public Class frmMain
             ' open the options only if the password is ok
             If PasswordValid = True Then
                 ' settings potentially changed
-                Dim PasswordChanged As Boolean = Not PasswordValid
+                Dim ViewOnly As Boolean = Not PasswordValid
 
                 ' instantiate the options form
-                Using o As New frmOptions(PasswordChanged)
+                Using o As New frmOptions(ViewOnly)
                     ' place the form on the screen and show it - modal
                     Dim OrigPrinterIP As String = App.Configuration.PrinterIPAddress
                     o.ShowDialog()
