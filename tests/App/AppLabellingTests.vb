@@ -3,7 +3,7 @@ Imports GalaxyTrack.Mivivio.BundleApplicator
 Imports RenleTro.GalaxyTrack.Mivivio.Core
 
 ''' <summary>
-''' Issue 5: the labelling cycle, a missed label, Pause/Resume, Reset and the label eject, driven by
+''' The labelling cycle, a missed label, Pause/Resume, Reset and the label eject, driven by
 ''' bundles typed on the board stand-in (the applicator it plays puts each printed label on the pad).
 ''' </summary>
 <Collection("Station")>

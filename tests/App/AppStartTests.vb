@@ -2,7 +2,7 @@ Imports GalaxyTrack.Mivivio.BundleApplicator
 Imports RenleTro.GalaxyTrack.Mivivio.Core
 
 ''' <summary>
-''' Issue 4: the main window, its Core, IO board and printer connections, Ready and Exit, through frmMain.
+''' The main window, its Core, IO board and printer connections, Ready and Exit, through frmMain.
 ''' </summary>
 <Collection("Station")>
 Public Class AppStartTests

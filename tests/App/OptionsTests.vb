@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports GalaxyTrack.Mivivio.BundleApplicator
 
 ''' <summary>
-''' Issue 6: Options as frmMain opens it (Menu → Options → password → frmOptions), against the stand-ins.
+''' Options as frmMain opens it (Menu → Options → password → frmOptions), against the stand-ins.
 ''' A timer on the form's thread answers each modal dialog: the password box gets the next password,
 ''' frmOptions gets OnOptions, a message box is recorded in Messages and closed with OK.
 ''' </summary>
