@@ -344,7 +344,7 @@ Imports System.Text.RegularExpressions
                            )
         End Get
     End Property
-    Public ReadOnly Property GetTagUriString
+    Public Shadows ReadOnly Property GetTagUriString
         Get
             Dim TagstringSerialNbr As String = Plant.ToString + Line.ToString + Year.ToString.PadLeft(3, "0") + DOY.ToString.PadLeft(3, "0") + SerialNumber.ToString.PadLeft(5, "0")
             ' Pads prefix and item reference to the digit counts of the tag's partition.
