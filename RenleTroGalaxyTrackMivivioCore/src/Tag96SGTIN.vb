@@ -597,7 +597,7 @@ Imports System.Text.RegularExpressions
 
     Protected Overrides ReadOnly Property _UriEPCTagType() As String
         Get
-            Return "sgtin-96"
+            Return UriEPCTagType
         End Get
     End Property
 
