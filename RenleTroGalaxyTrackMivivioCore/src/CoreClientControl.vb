@@ -163,12 +163,10 @@ Public Class CoreClientControl
 	Public ReadOnly Property IsConnected() As Boolean
 		Get
 			' An open channel whose sign-in failed still counts as not connected.
-			Dim out As Boolean = (((Me.m_Client IsNot Nothing) AndAlso
+			Return (((Me.m_Client IsNot Nothing) AndAlso
 			(Me.m_Client.State = ServiceModel.CommunicationState.Opened)) AndAlso
 			((Me.m_AuthResponse IsNot Nothing) AndAlso
 			(Not Me.m_AuthResponse.IsError)))
-
-			Return out
 		End Get
 	End Property
 

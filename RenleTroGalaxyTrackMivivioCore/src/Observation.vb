@@ -291,7 +291,7 @@ Partial Public Class Observation
     ''' happens. The clone shares the same EPCEncoding instance.
     ''' </summary>
     Public Function Clone() As Observation
-        Dim Obs As New Observation With {
+        Return New Observation With {
             .ObservationTime = ObservationTime,
             .mEPCData = mEPCData,
             .SerializedTID = SerializedTID,
@@ -305,7 +305,6 @@ Partial Public Class Observation
             .Type = Type,
             .Status = Status,
             .mTagId = mTagId}
-        Return Obs
     End Function
 
     ''' <summary>

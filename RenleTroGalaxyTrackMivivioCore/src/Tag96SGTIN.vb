@@ -348,20 +348,17 @@ Imports System.Text.RegularExpressions
         Get
             Dim TagstringSerialNbr As String = Plant.ToString + Line.ToString + Year.ToString.PadLeft(3, "0") + DOY.ToString.PadLeft(3, "0") + SerialNumber.ToString.PadLeft(5, "0")
             ' Pads prefix and item reference to the digit counts of the tag's partition.
-            Dim ReturnString As Object = String.Format("{0}.{1}.{2}.{3}", FilterValue.ToString, CompanyPrefix.ToString.PadLeft(CompanyPrefixLength, "0"), ItemReference.ToString.PadLeft(ItemReferenceLength, "0"), SerialNumber)
-            Return ReturnString
+            Return String.Format("{0}.{1}.{2}.{3}", FilterValue.ToString, CompanyPrefix.ToString.PadLeft(CompanyPrefixLength, "0"), ItemReference.ToString.PadLeft(ItemReferenceLength, "0"), SerialNumber)
         End Get
     End Property
 
     Public Overrides Function GetHexStringFull() As String
-        Dim TagHex As String = MyBase.GetHexStringFull
-        Return TagHex
+        Return MyBase.GetHexStringFull
     End Function
 
     Protected Shared Sub ThrowUriInvalidEx(ByVal EncodingScheme As String, ByVal Uri As String)
         Dim ExceptionMsg As String = String.Format("Uri is an invalid ""{1}"" EPC Tag Encoding Uri ""{0}"".", Uri, EncodingScheme)
-        Dim UriInvalidEx As New ArgumentException(ExceptionMsg, Uri)
-        Throw UriInvalidEx
+        Throw New ArgumentException(ExceptionMsg, Uri)
     End Sub
     ''' <summary>
     ''' Convert an EPC TagEncoding URI into an SGTIN96 EPC tag.
@@ -388,8 +385,7 @@ Imports System.Text.RegularExpressions
             Dim ParsedSerialNumber = CULng(UriParts(3))
 
             ' Returns an SGTIN96, not a Tag96SGTIN.
-            Dim SGTIN_Tag As New SGTIN96(ParsedFilterValue, ParsedPartitionValue, ParsedCompanyPrefix, ParsedItemReference, ParsedSerialNumber)
-            Return SGTIN_Tag
+            Return New SGTIN96(ParsedFilterValue, ParsedPartitionValue, ParsedCompanyPrefix, ParsedItemReference, ParsedSerialNumber)
 
         Else
             Throw New EPCUriInvalidException(EncodingScheme, Uri)
