@@ -82,9 +82,9 @@ Friend Class TagObservationStore
     Private fDBManager As DBManager
 
     Private FlagForSignalAddedData As ManualResetEvent
-    Private FlagForSignalPassedData As ManualResetEvent
+    Private FlagForSignalPalletData As ManualResetEvent
     Private fadd_obs_count As Integer
-    Private fwat_obs_count As Integer
+    Private fadd_pallet_count As Integer
 
     Shared Sub New()
         Main_SchemaList = New SortedList(Of String, String) From {
@@ -100,7 +100,7 @@ Friend Class TagObservationStore
         fDataStoreConnString = "Data Source=" & fDataStorePath
         fSettingsPath = Path.Combine(CoreClientControl.GetCommonAppDataPath(), DB_VERSION_KEY & ".txt")
         FlagForSignalAddedData = New ManualResetEvent(False)
-        FlagForSignalPassedData = New ManualResetEvent(False)
+        FlagForSignalPalletData = New ManualResetEvent(False)
     End Sub
 
     ''' <summary>
@@ -304,8 +304,8 @@ Friend Class TagObservationStore
 
         REM STEP 1: Read first pallet row in PalletLog
 
-        Dim Key1 As String = String.Empty
-        result = Me.fDBManager.TrySelectPallet(Key1, myThePallet)
+        Dim PalletKey As String = String.Empty
+        result = Me.fDBManager.TrySelectPallet(PalletKey, myThePallet)
 
         If result = False Then Return TryGetPallet
 
@@ -411,19 +411,19 @@ Friend Class TagObservationStore
     End Property
 
     ''' <summary>
-    ''' Any value of zero or below resets FlagForSignalPassedData, so a count that has gone negative
+    ''' Any value of zero or below resets FlagForSignalPalletData, so a count that has gone negative
     ''' still reads as empty.
     ''' </summary>
     Private Property StoredPalletCount() As Integer
         Get
-            Return Me.fwat_obs_count
+            Return Me.fadd_pallet_count
         End Get
         Set(ByVal value As Integer)
-            Me.fwat_obs_count = value
-            If Me.fwat_obs_count > 0 Then
-                FlagForSignalPassedData.Set()
+            Me.fadd_pallet_count = value
+            If Me.fadd_pallet_count > 0 Then
+                FlagForSignalPalletData.Set()
             Else
-                FlagForSignalPassedData.Reset()
+                FlagForSignalPalletData.Reset()
             End If
         End Set
     End Property
@@ -543,10 +543,10 @@ Friend Class TagObservationStore
                     Directory.CreateDirectory(CurrentFolder)
                 End If
 
-                Dim enginee As New System.Data.SqlServerCe.SqlCeEngine(fname)
+                Dim engine As New System.Data.SqlServerCe.SqlCeEngine(fname)
                 ' CreateDatabase throws if the file already exists, which is why OpenStore checks
                 ' FileExists first.
-                enginee.CreateDatabase()
+                engine.CreateDatabase()
 
                 Dim cn As New System.Data.SqlServerCe.SqlCeConnection(fname)
                 cn.Open()
@@ -564,18 +564,18 @@ Friend Class TagObservationStore
 
         REM ALL CEDB Tables named here...
 
-        Private Function Initialise_TagObservationStore(ByVal coming As SqlServerCe.SqlCeConnection) As Boolean
+        Private Function Initialise_TagObservationStore(ByVal cn As SqlServerCe.SqlCeConnection) As Boolean
             REM iterate over all values in Main_SchemaList and execute each
             REM execute command with exception handling in case concurrent process already created...
 
             Try
                 ' Each CREATE runs in its own Try, so one failing statement does not stop the
                 ' rest. The function still returns True in that case.
-                For Each myKVP2 As String In TagObservationStore.Main_SchemaList.Values
+                For Each myCreateTable As String In TagObservationStore.Main_SchemaList.Values
 
                     Try
-                        Dim comd As SqlServerCe.SqlCeCommand = coming.CreateCommand
-                        comd.CommandText = myKVP2
+                        Dim comd As SqlServerCe.SqlCeCommand = cn.CreateCommand
+                        comd.CommandText = myCreateTable
                         comd.ExecuteNonQuery()
 
                     Catch ex As Exception
@@ -788,7 +788,7 @@ Friend Class TagObservationStore
         End Function
 
         REM Read All Bundles for a pallet, use EPC as ID, Save to List(Bundles)
-        Public Function TrySelectBundles(ByVal PalletId As String, ByRef LBundles As List(Of Bundle)) As Boolean
+        Public Function TrySelectBundles(ByVal PalletEPC As String, ByRef LBundles As List(Of Bundle)) As Boolean
 
             Dim result As Boolean = False
 
@@ -797,7 +797,7 @@ Friend Class TagObservationStore
                 ' Bundles are matched on PalletEPC, not on the PalletId written by
                 ' AddPallet_Bundles. A bundle row with a NULL PalletEPC never matches, because =
                 ' NULL is not true in SQL.
-                Dim ComString As String = String.Format("SELECT RecordId,PalletId,Timestamp,Type,Status,TagEPC,TagTID,PalletEPC,Portal FROM BundleLog WHERE PalletEPC={0}", AsValueString(PalletId, 60, True))
+                Dim ComString As String = String.Format("SELECT RecordId,PalletId,Timestamp,Type,Status,TagEPC,TagTID,PalletEPC,Portal FROM BundleLog WHERE PalletEPC={0}", AsValueString(PalletEPC, 60, True))
 
                 ' A new list is assigned even when the query fails. A pallet with no bundles gives
                 ' True with an empty list.
@@ -999,7 +999,7 @@ Friend Class TagObservationStore
         End Function
 
         REM Read Next Pallet from PalletLog
-        Public Function TrySelectPallet(ByRef ObsKey As String, ByRef NextPallet As Pallet) As Boolean
+        Public Function TrySelectPallet(ByRef PalletKey As String, ByRef NextPallet As Pallet) As Boolean
             REM MUSTN'T DO DELETE
             Dim result As Boolean = False
 
@@ -1026,9 +1026,9 @@ Friend Class TagObservationStore
                                 .RFIDTID = GetStringValue(ObservationReader("TagTID"), "")
                                 .Portal = GetStringValue(ObservationReader("Portal"), "")
 
-                                ' ObsKey receives the EPC because pallets are deleted by TagEPC,
+                                ' PalletKey receives the EPC because pallets are deleted by TagEPC,
                                 ' not by RecordId.
-                                ObsKey = .RFIDEPC
+                                PalletKey = .RFIDEPC
                                 result = True
                             End With
 
