@@ -325,7 +325,7 @@ Friend Class TagObservationStore
             .RecordId = myThePallet.RecordId
             ' RFIDEPC is rebuilt as a hex string from the SGTIN96Tag encoding rather than copied
             ' from the stored text.
-            .RFIDEPC = CType(myThePallet.SGTIN96Tag, EPCEncoding).GetHexString
+            .RFIDEPC = myThePallet.SGTIN96Tag.GetHexString
             .RFIDTID = myThePallet.RFIDTID
             .StationName = myThePallet.StationName
             .Status = myThePallet.Status
