@@ -1250,8 +1250,8 @@ Public Class CoreClientControl
 					' again next pass.
 					If m_Store.NoPallets AndAlso (m_PalletQueue.IsEmpty = False) Then
 						Dim r As CoreResponse = Nothing
-						Dim Bundle As Pallet_Bundles = m_PalletQueue.Peek
-						SendPalletBundles(Bundle, r)
+						Dim PalletBundles As Pallet_Bundles = m_PalletQueue.Peek
+						SendPalletBundles(PalletBundles, r)
 						AppLogger.LogMsg(LogLevel.DBG, Localization.Catalog.GetString(2746), r.IsError.ToString, r.ErrMsg)
 						If (r IsNot Nothing AndAlso Not r.IsError) Then
 							m_PalletQueue.Dequeue()
