@@ -2,7 +2,6 @@ Imports System.Runtime.Serialization
 Imports System.Xml.Serialization
 Imports RenleTro.RFID.EPCglobal.TDS
 Imports RenleTro.GS1
-Imports RenleTro.GS1.EPC
 
 
 <Serializable>

@@ -15,7 +15,3 @@ Namespace Global.RenleTro.GS1
 	End Class
 
 End Namespace
-
-' Observation.vb imports this namespace.
-Namespace Global.RenleTro.GS1.EPC
-End Namespace
